@@ -28,7 +28,7 @@ Public Class Form1
                 ' Schloß
                 Dim schwarz As Color = Color.Black
                 Dim myPen As New Pen(schwarz, 4)
-                Const Px1 As Integer = 663
+                Const Px1 As Integer = 659
                 Const Py1 As Integer = 129
                 Const Px2 As Integer = 671
                 Const Py2 As Integer = 129
@@ -44,9 +44,7 @@ Public Class Form1
 
                 e1.DrawPolygon(myPen, MyPunkte)
                 e1.FillPolygon(Brushes.Black, MyPunkte)
-                ' With Px1 = 663 the bar runs from x 656 to 674 at y 141. This is the same span
-                ' LICHTEIN and LICHTAUS get from 659 - 3 and 671 + 3.
-                e1.DrawLine(myPen, Px1 - 7, Py1 + 12, Px2 + 3, Py1 + 12)
+                e1.DrawLine(myPen, Px1 - 3, Py1 + 12, Px2 + 3, Py1 + 12)
 
 
                 ' Ein-/Ausgänge zu Daten / Takt
