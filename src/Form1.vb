@@ -45,6 +45,7 @@ Public Class Form1
                 e1.DrawPolygon(myPen, MyPunkte)
                 e1.FillPolygon(Brushes.Black, MyPunkte)
                 e1.DrawLine(myPen, Px1 - 3, Py1 + 12, Px2 + 3, Py1 + 12)
+                myPen.Dispose()
 
 
                 ' Ein-/Ausgänge zu Daten / Takt
@@ -86,6 +87,7 @@ Public Class Form1
         End If
 
         STAKT()
+        PictureBox1.Refresh()
     End Sub
 
     ''' <summary>
@@ -118,7 +120,7 @@ Public Class Form1
 
     Private Sub LICHTEIN()
         ' Anschalten des Zahlenschlosses
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         ' Schloß
         Dim Gruen As Color = Color.Lime
         Dim myPen As New Pen(Gruen, 4)
@@ -157,6 +159,8 @@ Public Class Form1
         e1.DrawLine(Pens.Lime, 665, 135, 685, 156)
         e1.DrawLine(Pens.Lime, 665, 135, 685, 171)
         e1.DrawLine(Pens.Lime, 665, 135, 685, 186)
+        myPen.Dispose()
+        e1.Dispose()
 
     End Sub
     ''' <summary>
@@ -165,7 +169,7 @@ Public Class Form1
     ''' </summary>
     Private Sub LICHTAUS()
         ' Ausschalten des Zahlenschlosses
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         ' Schloß
         Dim Schwarz As Color = Color.Black
         Dim myPen As New Pen(Schwarz, 4)
@@ -200,6 +204,8 @@ Public Class Form1
         e1.DrawLine(Pens.DarkGray, 665, 135, 685, 156)
         e1.DrawLine(Pens.DarkGray, 665, 135, 685, 171)
         e1.DrawLine(Pens.DarkGray, 665, 135, 685, 186)
+        myPen.Dispose()
+        e1.Dispose()
 
     End Sub
     ''' <summary>
@@ -208,7 +214,7 @@ Public Class Form1
     ''' </summary>
     Private Sub N1()
         ' Anschalten der Latches 1
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
@@ -223,11 +229,14 @@ Public Class Form1
             L1 = 0
             e1.FillEllipse(MyAus, 120, 385, 10, 10)
         End If
+        MyAus.Dispose()
+        MyEin.Dispose()
+        e1.Dispose()
 
     End Sub
     Private Sub N2()
         ' Anschalten der Latches 2
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
@@ -241,12 +250,15 @@ Public Class Form1
             L2 = 0
             e1.FillEllipse(MyAus, 175, 385, 10, 10)
         End If
+        MyAus.Dispose()
+        MyEin.Dispose()
+        e1.Dispose()
         ' This call must stay after the L2 update, because N1 replaces L1 with D.
         N1()
     End Sub
     Private Sub N3()
         ' Anschalten der Latches 3
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
@@ -260,11 +272,14 @@ Public Class Form1
             L3 = 0
             e1.FillEllipse(MyAus, 230, 385, 10, 10)
         End If
+        MyAus.Dispose()
+        MyEin.Dispose()
+        e1.Dispose()
         N2()
     End Sub
     Private Sub N4()
         ' Anschalten der Latches 4
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
@@ -278,11 +293,14 @@ Public Class Form1
             L4 = 0
             e1.FillEllipse(MyAus, 285, 385, 10, 10)
         End If
+        MyAus.Dispose()
+        MyEin.Dispose()
+        e1.Dispose()
         N3()
     End Sub
     Private Sub N5()
         ' Anschalten der Latches 5
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
@@ -296,11 +314,14 @@ Public Class Form1
             L5 = 0
             e1.FillEllipse(MyAus, 340, 385, 10, 10)
         End If
+        MyAus.Dispose()
+        MyEin.Dispose()
+        e1.Dispose()
         N4()
     End Sub
     Private Sub N6()
         ' Anschalten der Latches 6
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
@@ -314,11 +335,14 @@ Public Class Form1
             L6 = 0
             e1.FillEllipse(MyAus, 395, 385, 10, 10)
         End If
+        MyAus.Dispose()
+        MyEin.Dispose()
+        e1.Dispose()
         N5()
     End Sub
     Private Sub N7()
         ' Anschalten der Latches 7
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
@@ -332,11 +356,14 @@ Public Class Form1
             L7 = 0
             e1.FillEllipse(MyAus, 450, 385, 10, 10)
         End If
+        MyAus.Dispose()
+        MyEin.Dispose()
+        e1.Dispose()
         N6()
     End Sub
     Private Sub N8()
         ' Anschalten der Latches 8
-        Dim e1 As Graphics = PictureBox1.CreateGraphics()
+        Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
@@ -350,6 +377,9 @@ Public Class Form1
             L8 = 0
             e1.FillEllipse(MyAus, 505, 385, 10, 10)
         End If
+        MyAus.Dispose()
+        MyEin.Dispose()
+        e1.Dispose()
         N7()
     End Sub
 

@@ -13,7 +13,7 @@ Public Class Form1Tests
         Next
     End Sub
 
-    ' The lit lock is drawn on the screen only, so its centre is read from there.
+    ' The lock's centre as the screen shows it.
     Private Shared Function LockOnScreen(f As Form1) As Integer
         Using shot As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(shot)
             g.CopyFromScreen(f.PictureBox1.PointToScreen(New Point(665, 132)), Point.Empty, shot.Size)
@@ -56,7 +56,12 @@ Public Class Form1Tests
         Using f = ShownForm()
             Enter(f, "10101011")
             Assert.Equal("11010101", Latches(f))
+            ' A repaint, as after the window was covered, keeps the lit lock and the filled rings.
+            f.PictureBox1.Refresh()
             Assert.Equal(Color.Lime.ToArgb(), LockOnScreen(f))
+            Dim picture As Bitmap = f.PictureBox1.Image
+            Assert.Equal(Color.Red.ToArgb(), picture.GetPixel(125, 390).ToArgb())
+            Assert.Equal(Color.DarkGray.ToArgb(), picture.GetPixel(235, 390).ToArgb())
             Enter(f, "1")
             Assert.Equal("11101010", Latches(f))
             Assert.Equal(Color.Black.ToArgb(), LockOnScreen(f))
