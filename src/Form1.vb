@@ -24,41 +24,39 @@ Public Class Form1
         ' Erstelle ein aus-geschaltetes Zahlenschloss
 
         Using e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
-            Using myBrush As New SolidBrush(Color.FromArgb(180, Color.Black))
-                ' Schloß
-                Dim schwarz As Color = Color.Black
-                Dim myPen As New Pen(schwarz, 4)
-                Const Px1 As Integer = 659
-                Const Py1 As Integer = 129
-                Const Px2 As Integer = 671
-                Const Py2 As Integer = 129
-                Const Px3 As Integer = 665
-                Const Py3 As Integer = 138
+            ' Schloß
+            Dim schwarz As Color = Color.Black
+            Dim myPen As New Pen(schwarz, 4)
+            Const Px1 As Integer = 659
+            Const Py1 As Integer = 129
+            Const Px2 As Integer = 671
+            Const Py2 As Integer = 129
+            Const Px3 As Integer = 665
+            Const Py3 As Integer = 138
 
-                Dim MyPunkte() As Point = {
-                    New Point(Px1, Py1),
-                    New Point(Px2, Py2),
-                    New Point(Px3, Py3),
-                    New Point(Px1, Py1)
-                    }
+            Dim MyPunkte() As Point = {
+                New Point(Px1, Py1),
+                New Point(Px2, Py2),
+                New Point(Px3, Py3),
+                New Point(Px1, Py1)
+                }
 
-                e1.DrawPolygon(myPen, MyPunkte)
-                e1.FillPolygon(Brushes.Black, MyPunkte)
-                e1.DrawLine(myPen, Px1 - 3, Py1 + 12, Px2 + 3, Py1 + 12)
-                myPen.Dispose()
+            e1.DrawPolygon(myPen, MyPunkte)
+            e1.FillPolygon(Brushes.Black, MyPunkte)
+            e1.DrawLine(myPen, Px1 - 3, Py1 + 12, Px2 + 3, Py1 + 12)
+            myPen.Dispose()
 
 
-                ' Ein-/Ausgänge zu Daten / Takt
-                e1.DrawEllipse(Pens.Black, 120, 385, 10, 10)
-                e1.DrawEllipse(Pens.Black, 175, 385, 10, 10)
-                e1.DrawEllipse(Pens.Black, 230, 385, 10, 10)
-                e1.DrawEllipse(Pens.Black, 285, 385, 10, 10)
-                e1.DrawEllipse(Pens.Black, 340, 385, 10, 10)
-                e1.DrawEllipse(Pens.Black, 395, 385, 10, 10)
-                e1.DrawEllipse(Pens.Black, 450, 385, 10, 10)
-                e1.DrawEllipse(Pens.Black, 505, 385, 10, 10)
+            ' Ein-/Ausgänge zu Daten / Takt
+            e1.DrawEllipse(Pens.Black, 120, 385, 10, 10)
+            e1.DrawEllipse(Pens.Black, 175, 385, 10, 10)
+            e1.DrawEllipse(Pens.Black, 230, 385, 10, 10)
+            e1.DrawEllipse(Pens.Black, 285, 385, 10, 10)
+            e1.DrawEllipse(Pens.Black, 340, 385, 10, 10)
+            e1.DrawEllipse(Pens.Black, 395, 385, 10, 10)
+            e1.DrawEllipse(Pens.Black, 450, 385, 10, 10)
+            e1.DrawEllipse(Pens.Black, 505, 385, 10, 10)
 
-            End Using
         End Using
     End Sub
 
@@ -215,7 +213,6 @@ Public Class Form1
     Private Sub N1()
         ' Anschalten der Latches 1
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
-        Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
 
@@ -237,7 +234,6 @@ Public Class Form1
     Private Sub N2()
         ' Anschalten der Latches 2
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
-        Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
 
@@ -259,7 +255,6 @@ Public Class Form1
     Private Sub N3()
         ' Anschalten der Latches 3
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
-        Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
 
@@ -280,7 +275,6 @@ Public Class Form1
     Private Sub N4()
         ' Anschalten der Latches 4
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
-        Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
 
@@ -301,7 +295,6 @@ Public Class Form1
     Private Sub N5()
         ' Anschalten der Latches 5
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
-        Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
 
@@ -322,7 +315,6 @@ Public Class Form1
     Private Sub N6()
         ' Anschalten der Latches 6
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
-        Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
 
@@ -343,7 +335,6 @@ Public Class Form1
     Private Sub N7()
         ' Anschalten der Latches 7
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
-        Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
 
@@ -364,7 +355,6 @@ Public Class Form1
     Private Sub N8()
         ' Anschalten der Latches 8
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
-        Dim Rott As Color = Color.Red
         Dim MyAus As New SolidBrush(Color.DarkGray)
         Dim MyEin As New SolidBrush(Color.Red)
 
