@@ -25,8 +25,7 @@ Public Class Form1
 
         Using e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
             ' Schloß
-            Dim schwarz As Color = Color.Black
-            Dim myPen As New Pen(schwarz, 4)
+            Dim myPen As New Pen(Color.Black, 4)
             Const Px1 As Integer = 659
             Const Py1 As Integer = 129
             Const Px2 As Integer = 671
@@ -120,8 +119,7 @@ Public Class Form1
         ' Anschalten des Zahlenschlosses
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         ' Schloß
-        Dim Gruen As Color = Color.Lime
-        Dim myPen As New Pen(Gruen, 4)
+        Dim myPen As New Pen(Color.Lime, 4)
 
         Const Px1 As Integer = 659
         Const Py1 As Integer = 129
@@ -169,8 +167,7 @@ Public Class Form1
         ' Ausschalten des Zahlenschlosses
         Dim e1 As Graphics = Graphics.FromImage(PictureBox1.Image)
         ' Schloß
-        Dim Schwarz As Color = Color.Black
-        Dim myPen As New Pen(Schwarz, 4)
+        Dim myPen As New Pen(Color.Black, 4)
         Const Px1 As Integer = 659
         Const Py1 As Integer = 129
         Const Px2 As Integer = 671
